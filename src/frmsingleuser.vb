@@ -1,0 +1,3 @@
+Public Class frmsingleuser
+    Inherits System.Windows.Forms.Form
+End Class
