@@ -27,7 +27,7 @@ Public Class frmmainTests
 
     <Fact>
     Public Sub MissingProductRowShowsRegistrationDllError()
-        Dim database = AppDomain.CurrentDomain.BaseDirectory & "exam.db", shipped = IO.File.ReadAllBytes(database)
+        Dim database = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "exam.db"), shipped = IO.File.ReadAllBytes(database)
         Try
             Using db As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & database)
                 db.Open()
